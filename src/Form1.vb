@@ -102,7 +102,9 @@ Public Class Form1
         PlanszaGlowna.Location = New Point((Me.Width - PlanszaGlowna.Width) / 2, Splitter1.Height + 10)
 
         'aktualizacja koloru i pozycji naszych pol
-        GeneratorPol()
+        ' Below 30 pixels a tile (a fifth of the board less 5) would have no size, which the Bitmap
+        ' constructors reject, so a window that small keeps the last drawing.
+        If PlanszaGlowna.Width >= 30 Then GeneratorPol()
 
     End Sub
 
@@ -168,6 +170,7 @@ Public Class Form1
 
                 Next
             Next
+            biale.Dispose()
             '========================================================================================================================
         Else
             Dim biale As New SolidBrush(Color.FromArgb(60, 240, 240, 240))
@@ -192,11 +195,14 @@ Public Class Form1
                     Next
                 Next
             Next
+            biale.Dispose()
         End If
 
 
         ' These hold only the background with empty cells. Every redraw draws the tiles on a clone
         ' of them, so old tile positions leave no trace.
+        If GlownaMapa IsNot Nothing Then GlownaMapa.Dispose()
+        If WzorMapa IsNot Nothing Then WzorMapa.Dispose()
         GlownaMapa = glownaB.Clone()
         WzorMapa = wzorB.Clone()
 
@@ -204,6 +210,8 @@ Public Class Form1
         'Pamintac o tym ze trzeba zwinc naszego grafika po operacji
         Gg.Dispose()
         Wg.Dispose()
+        glownaB.Dispose()
+        wzorB.Dispose()
 
         'Teraz pola są dla nas rozlożone i musimy przypisac kolory. Robimy to w funkcji
         'generujWzor(). Losujemy kolor ktory nam ma sie pokazac. Przy tym
@@ -333,6 +341,7 @@ Public Class Form1
                         ' scales them to the current cell size.
                         Dim t As Image = ZmienRozmiar(kolekcjaWzor.Item(i).img, New Size(WielkoscPolaWzor, WielkoscPolaWzor), True)
                         Wg.DrawImage(t, polaWzoru(x, y).Location.X, polaWzoru(x, y).Location.Y, t.Width - 1, t.Height - 1)
+                        t.Dispose()
 
                     End If
                 Next
@@ -340,7 +349,10 @@ Public Class Form1
             Next
 
         Next
+        Wg.Dispose()
+        Dim staryWzor As Image = wzor.Image
         wzor.Image = wzorB
+        staryWzor.Dispose()
 
 
         For i As Integer = 0 To 4
@@ -356,6 +368,7 @@ Public Class Form1
 
 
                             Gg.DrawImage(t, kolekcjapol(k).rect.Location.X, kolekcjapol(k).rect.Location.Y, t.Width - 1, t.Height - 1)
+                            t.Dispose()
 
 
                         End If
@@ -364,10 +377,14 @@ Public Class Form1
             Next
         Next
 
+        Gg.Dispose()
+        Dim staraPlansza As Image = PlanszaGlowna.Image
         PlanszaGlowna.Image = glownaB
+        staraPlansza.Dispose()
 
-        ' Every redraw ends with the win check, so a move is checked right after it is drawn.
-        KoniecGry()
+        ' Every redraw of a board that still takes moves ends with the win check, so a move is
+        ' checked right after it is drawn, and a solved board doesn't show the message again.
+        If PlanszaGlowna.Enabled Then KoniecGry()
 
     End Sub
     ''' <summary>
@@ -599,6 +616,7 @@ Public Class Form1
                     'polaBool
                     polaGlowneBool(x, y) = False
                     polaGlowneBool(x - 1, y) = True
+                    Exit For
                 End If
 
                 If (kolekcjapol(i).x - 1 = x) And kolekcjapol(i).y = y Then
@@ -610,6 +628,7 @@ Public Class Form1
                     'polaBool
                     polaGlowneBool(x, y) = False
                     polaGlowneBool(x + 1, y) = True
+                    Exit For
                 End If
 
                 If (kolekcjapol(i).y - 1 = y) And kolekcjapol(i).x = x Then
@@ -621,6 +640,7 @@ Public Class Form1
                     'PolaBool
                     polaGlowneBool(x, y) = False
                     polaGlowneBool(x, y + 1) = True
+                    Exit For
                 End If
 
                 If (kolekcjapol(i).y + 1) = y And kolekcjapol(i).x = x Then
@@ -633,6 +653,7 @@ Public Class Form1
                     'polaBool
                     polaGlowneBool(x, y) = False
                     polaGlowneBool(x, y - 1) = True
+                    Exit For
 
 
                 End If

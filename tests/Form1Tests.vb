@@ -38,10 +38,11 @@ Public Class Form1Tests
             Return GetType(Form1).GetField(nazwa, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Me)
         End Function
 
-        ' Sends a mouse event to the board at the centre of a cell.
-        Sub Mysz(zdarzenie As String, komorka As Point)
+        ' Sends a mouse event to the board at the centre of a cell, or at its top-left corner.
+        Sub Mysz(zdarzenie As String, komorka As Point, Optional wRogu As Boolean = False)
             Dim krok As Integer = Pole("WielkoscPola")
-            Dim e As New MouseEventArgs(MouseButtons.Left, 1, 10 + krok * komorka.X + krok \ 2, 10 + krok * komorka.Y + krok \ 2, 0)
+            Dim odstep As Integer = If(wRogu, 0, krok \ 2)
+            Dim e As New MouseEventArgs(MouseButtons.Left, 1, 10 + krok * komorka.X + odstep, 10 + krok * komorka.Y + odstep, 0)
             GetType(Control).GetMethod(zdarzenie, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(PlanszaGlowna, {e})
         End Sub
 
@@ -138,6 +139,12 @@ Public Class Form1Tests
                 Przesun(oczekiwana, przerwa, klocek)
                 Assert.Equal(oczekiwana, gra.KoloryPlanszy())
             Next
+            ' The gap's top-left corner lies in the hit areas of the tiles left of and above it;
+            ' only one of them moves in, and one gap is left.
+            gra.Mysz("OnMouseClick", przerwa, True)
+            Dim plansza As Color(,) = gra.KoloryPlanszy()
+            Assert.NotEqual(oczekiwana(4, 4), plansza(4, 4))
+            Assert.Single(plansza.Cast(Of Color).Where(Function(c) c = oczekiwana(4, 4)))
         End Using
     End Sub
 
@@ -168,6 +175,9 @@ Public Class Form1Tests
                 Assert.Equal(plansza, gra.KoloryPlanszy())
                 Assert.Equal(wzor, gra.KoloryWzoru())
             Next
+            ' A window too small for the board keeps the last drawing.
+            gra.Size = New Size(230, 230)
+            Assert.Equal(plansza, gra.KoloryPlanszy())
             Pompuj()
             Dim obraz As Image = gra.PlanszaGlowna.Image
             gra.WindowState = FormWindowState.Minimized
