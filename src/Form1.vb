@@ -243,12 +243,12 @@ Public Class Form1
 
         For i As Integer = 0 To 2
             For j As Integer = 0 To 2
-                Dim coile As Integer
+                Dim nrKoloru As Integer
                 While True
-                    coile = ran.Next(0, 6)
+                    nrKoloru = ran.Next(0, 6)
                     ' A colour may appear at most 4 times in the pattern, because the board holds
                     ' exactly 4 of each. With more, the centre could never match.
-                    If kolory(coile) + 1 <= 4 Then
+                    If kolory(nrKoloru) + 1 <= 4 Then
                         Exit While
                     End If
                 End While
@@ -259,12 +259,12 @@ Public Class Form1
 
                 poleWzoru.x = i
                 poleWzoru.y = j
-                poleWzoru.kolor = coile 'nr_koloru na naszej liscie kolorow
-                poleWzoru.img = ZmienRozmiar(listaKolorow(coile), New Size(WielkoscPolaWzor, WielkoscPolaWzor), True)
+                poleWzoru.kolor = nrKoloru 'nr_koloru na naszej liscie kolorow
+                poleWzoru.img = ZmienRozmiar(listaKolorow(nrKoloru), New Size(WielkoscPolaWzor, WielkoscPolaWzor), True)
 
                 'Dzieki tej tablicy sprawdzimy jak wyglada nasz koniec gry. Mamy w niej po kolei jakie kolory nasze pola przybralo
-                listaKoncaGry.Add(coile)
-                kolory(coile) += 1 'zwieksz ilosc uzytych razy.
+                listaKoncaGry.Add(nrKoloru)
+                kolory(nrKoloru) += 1 'zwieksz ilosc uzytych razy.
 
 
                 ' The image is drawn one pixel smaller to match the cell rectangle, which is one
@@ -283,15 +283,15 @@ Public Class Form1
                     'Nie rob nic bo mamy pozycje na ktora nie możemy nic nakladac.
                 Else
                     'nadajemy kolor i rysujemy
-                    Dim coile As Integer
+                    Dim nrKoloru As Integer
 
                     While True
-                        coile = ran.Next(0, 6)
+                        nrKoloru = ran.Next(0, 6)
                         ' ReDim above reset the counts. 24 tiles with at most 4 of each of 6
                         ' colours means every colour is used exactly 4 times. The loop always
                         ' finds a colour with room left, though it retries more as colours fill
                         ' up.
-                        If kolory(coile) + 1 <= 4 Then
+                        If kolory(nrKoloru) + 1 <= 4 Then
                             'dostalismy kolor
                             Exit While
                         End If
@@ -300,10 +300,10 @@ Public Class Form1
                     kolekWzor.rect = polaGlowne(i, j)
                     kolekWzor.x = i
                     kolekWzor.y = j
-                    kolekWzor.kolor = coile
-                    kolekWzor.img = ZmienRozmiar(listaKolorow(coile), New Size(WielkoscPola, WielkoscPola), True)
+                    kolekWzor.kolor = nrKoloru
+                    kolekWzor.img = ZmienRozmiar(listaKolorow(nrKoloru), New Size(WielkoscPola, WielkoscPola), True)
 
-                    kolory(coile) += 1
+                    kolory(nrKoloru) += 1
 
 
                     'Przypisujemy też wartosc grafice:
