@@ -237,7 +237,7 @@ Public Class Form1
 
 
         Dim poleWzoru As New polaWzoruS()
-        Dim kolekWzor As New polaGryS()
+        Dim poleGry As New polaGryS()
 
         Dim kolory(5) As Integer 'Ile razy wylosowalismy dany kolor
 
@@ -297,18 +297,18 @@ Public Class Form1
                         End If
                     End While
 
-                    kolekWzor.rect = polaGlowne(i, j)
-                    kolekWzor.x = i
-                    kolekWzor.y = j
-                    kolekWzor.kolor = nrKoloru
-                    kolekWzor.img = ZmienRozmiar(listaKolorow(nrKoloru), New Size(WielkoscPola, WielkoscPola), True)
+                    poleGry.rect = polaGlowne(i, j)
+                    poleGry.x = i
+                    poleGry.y = j
+                    poleGry.kolor = nrKoloru
+                    poleGry.img = ZmienRozmiar(listaKolorow(nrKoloru), New Size(WielkoscPola, WielkoscPola), True)
 
                     kolory(nrKoloru) += 1
 
 
                     'Przypisujemy też wartosc grafice:
-                    Gg.DrawImage(kolekWzor.img, polaGlowne(i, j).Location.X, polaGlowne(i, j).Location.Y, kolekWzor.img.Width - 1, kolekWzor.img.Height - 1)
-                    kolekcjapol.Add(kolekWzor)
+                    Gg.DrawImage(poleGry.img, polaGlowne(i, j).Location.X, polaGlowne(i, j).Location.Y, poleGry.img.Width - 1, poleGry.img.Height - 1)
+                    kolekcjapol.Add(poleGry)
                 End If
             Next
         Next
