@@ -330,10 +330,8 @@ Public Class Form1
         For x As Integer = 0 To 2
 
             For y As Integer = 0 To 2
-                Dim liczbaPol As Integer = kolekcjaWzor.Count
-
                 ' Collection is 1-based, so the index runs from 1 to Count.
-                For i As Integer = 1 To liczbaPol
+                For i As Integer = 1 To kolekcjaWzor.Count
                     If x = kolekcjaWzor.Item(i).x And y = kolekcjaWzor.Item(i).y Then
 
 
